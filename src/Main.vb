@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class Main
     Private Declare Function FindWindow Lib "user32.dll" _
-    Alias "FindWindowA" (ByVal lpClassName As String, _
+    Alias "FindWindowA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpClassName As String, _
     ByVal lpWindowName As String) As IntPtr
     Private Declare Function SetParent Lib "user32.dll" _
     (ByVal hWndChild As IntPtr, ByVal hWndNewParent As IntPtr) As IntPtr

@@ -1,10 +1,8 @@
 ''' <summary>
-''' Shows the editor as SSE_StartMenu does, with WorkingDir on a fresh folder that holds a Temp.
+''' Starts the editor as the engine does, on a fresh working folder.
 ''' </summary>
 Module Editor
     Sub Start()
-        F1.Show()
-        WorkingDir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(WorkingDir & "\Temp")
+        Main.SSE_StartMenu(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
     End Sub
 End Module

@@ -117,6 +117,7 @@ Public Class EditorTests
         Assert.Equal("Loading", StatusBar1.Panels(0).Text)
         Assert.Equal(150, StatusBar1.progressBar.Value)
         Assert.Throws(Of ArgumentOutOfRangeException)(Sub() Main.SSE_SetStatusProgress(201))
+        Main.SSE_SetStatusText("Ready")
     End Sub
 
     Private Sub Mouse(ByVal button As Control, ByVal handler As String)
