@@ -12,6 +12,8 @@ Public Class EditorTests
         F1.ComboBox1.SelectedIndex = 2
         Assert.Same(Sun.Planets(1), F1.PropertyGrid1.SelectedObject)
         Assert.Equal(1, Main.SSE_GetCurrentPlanet())
+        F1.ComboBox1.SelectedIndex = -1
+        Assert.Equal(1, Main.SSE_GetCurrentPlanet())
         F1.ComboBox1.SelectedIndex = 0
         Assert.Same(Sun.MainSun, F1.PropertyGrid1.SelectedObject)
     End Sub
