@@ -19,6 +19,14 @@ static uint32_t used;
 
 static int ignore_error(Display *d, XErrorEvent *e) { return 0; }
 
+/* One connection of its own to the X server that Mono draws on, opened at first use. */
+static Display *connect_display(void)
+{
+    if (!display)
+        display = XOpenDisplay(NULL);
+    return display;
+}
+
 static Window find(Window w, const char *title)
 {
     Window root, parent, *children, found = 0;
@@ -44,9 +52,7 @@ uintptr_t FindWindowA(const char *class_name, const char *title)
 {
     Window found = 0;
 
-    if (!display)
-        display = XOpenDisplay(NULL);
-    if (display && title) {
+    if (connect_display() && title) {
         /* A window may go away during the search; its errors are passed over. */
         int (*old)(Display *, XErrorEvent *) = XSetErrorHandler(ignore_error);
         found = find(DefaultRootWindow(display), title);
@@ -62,9 +68,7 @@ uintptr_t SetParent(uintptr_t child, uintptr_t parent)
     Window root, old = 0, *children;
     unsigned int n;
 
-    if (!display)
-        display = XOpenDisplay(NULL);
-    if (!display || !child)
+    if (!connect_display() || !child)
         return 0;
     if (XQueryTree(display, child, &root, &old, &children, &n) && children)
         XFree(children);
