@@ -313,7 +313,7 @@ Public Class Main
         Try
             ' Size 0 is applied to the engine's previous string before a new one is made. Any
             ' exception here is ignored, so allocation still proceeds.
-            CreateSingleString(OldStr, CType(0, UInt32))
+            CreateSingleString2(OldStr, CType(0, UInt32))
         Catch ex As Exception
         End Try
         CreateSingleString2(g_uiReturnString, CType(strFuncReturnValue.Length, UInt32))

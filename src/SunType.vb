@@ -155,7 +155,7 @@ Public Class SunType
     ''' Fields are set directly, bypassing the SunSize floor and the image setters, so no file is
     ''' written and no change flag is raised.
     ''' </summary>
-    Public Sub New(ByVal sun_name As String, ByVal sun_size As Integer, ByVal sun_gravity As Integer, ByVal atmos As Boolean, ByVal rot_speed As Single)
+    Public Sub New(ByVal sun_name As String, ByVal sun_size As Integer, ByVal sun_gravity As Single, ByVal atmos As Boolean, ByVal rot_speed As Single)
         Me.g_SunName = sun_name
         Me.g_SunSize = sun_size
         Me.g_SunGravity = sun_gravity

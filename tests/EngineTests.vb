@@ -20,6 +20,7 @@ Public Class EngineTests
         Main.SSE_SetPlanetName("Far World")
         Dim previous As UInt32 = Main.SSE_GetPlanetName(0)
         Assert.Equal("Far World", Read(Main.SSE_GetPlanetName(previous)))
+        Assert.Equal("Far World", Read(previous))
     End Sub
 
     <Fact>
