@@ -292,11 +292,9 @@ Public Class Main
     End Function
     Public Shared Sub SSE_StartMenu(ByVal Dir As String)
         F1.Show()
-        Dim c As String = Nothing
-        Dim t As String = "Solar System Viewport"
         ' A null class name makes FindWindow match on title alone, so the engine window must carry
         ' exactly this title. SetParent then embeds it inside PictureBox1.
-        DBPHandle = FindWindow(c, t)
+        DBPHandle = FindWindow(Nothing, "Solar System Viewport")
         SetParent(DBPHandle, F1.PictureBox1.Handle)
         WorkingDir = Dir
         ' The image setters in SunType save into Temp, so it must exist before any texture is
@@ -313,13 +311,13 @@ Public Class Main
         Try
             ' Size 0 is applied to the engine's previous string before a new one is made. Any
             ' exception here is ignored, so allocation still proceeds.
-            CreateSingleString2(OldStr, CType(0, UInt32))
+            CreateSingleString2(OldStr, 0)
         Catch ex As Exception
         End Try
-        CreateSingleString2(g_uiReturnString, CType(strFuncReturnValue.Length, UInt32))
+        CreateSingleString2(g_uiReturnString, strFuncReturnValue.Length)
         ' Declare marshals String as ANSI by default, so the byte count equals the character count
         ' including the terminator.
-        CopyMemory(g_uiReturnString, strFuncReturnValue, CType(strFuncReturnValue.Length, UInt32))
+        CopyMemory(g_uiReturnString, strFuncReturnValue, strFuncReturnValue.Length)
         ' The pointer is kept in a shared field and overwritten on every call.
         Return g_uiReturnString
     End Function
